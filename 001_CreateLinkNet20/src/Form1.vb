@@ -1,0 +1,34 @@
+Public Class Form1
+
+    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' Any failure, including fewer than five arguments or one shorter than three characters,
+        ' ends the process at once, so no window is ever shown.
+        Try
+            'Je crée l'argument pour la création du raccourci
+            Dim arg1 As String = Right(My.Application.CommandLineArgs.Item(0).ToString, Len(My.Application.CommandLineArgs.Item(0).ToString) - 3)
+            ' Each argument loses its first three characters, whatever they are, and its position
+            ' alone sets its role. For example, "/t:C:\app.exe" gives "C:\app.exe".
+            Dim arg2 As String = Right(My.Application.CommandLineArgs.Item(1).ToString, Len(My.Application.CommandLineArgs.Item(1).ToString) - 3)
+            Dim arg3 As String = Right(My.Application.CommandLineArgs.Item(2).ToString, Len(My.Application.CommandLineArgs.Item(2).ToString) - 3)
+            Dim arg4 As String = Right(My.Application.CommandLineArgs.Item(3).ToString, Len(My.Application.CommandLineArgs.Item(3).ToString) - 3)
+            Dim arg5 As Object = Right(My.Application.CommandLineArgs.Item(4).ToString, Len(My.Application.CommandLineArgs.Item(4).ToString) - 3)
+
+            Dim shObj As New IWshRuntimeLibrary.IWshShell_Class
+            Dim LnkFileName As String = arg1
+            Dim aLink As IWshRuntimeLibrary.IWshShortcut
+            aLink = shObj.CreateShortcut(LnkFileName)
+            With aLink
+                .Arguments = arg3
+                .Description = arg4
+                .IconLocation = arg5
+                .TargetPath = arg2
+                .WindowStyle = 1
+                ' The shortcut file is written to disk only here.
+                .Save()
+            End With
+            End
+        Catch ex As Exception
+            End
+        End Try
+    End Sub
+End Class
