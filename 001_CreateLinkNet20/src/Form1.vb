@@ -5,13 +5,13 @@ Public Class Form1
         ' ends the process at once, so no window is ever shown.
         Try
             'Je crée l'argument pour la création du raccourci
-            Dim arg1 As String = Right(My.Application.CommandLineArgs.Item(0).ToString, Len(My.Application.CommandLineArgs.Item(0).ToString) - 3)
+            Dim arg1 As String = Strings.Right(My.Application.CommandLineArgs.Item(0).ToString, Len(My.Application.CommandLineArgs.Item(0).ToString) - 3)
             ' Each argument loses its first three characters, whatever they are, and its position
             ' alone sets its role. For example, "/t:C:\app.exe" gives "C:\app.exe".
-            Dim arg2 As String = Right(My.Application.CommandLineArgs.Item(1).ToString, Len(My.Application.CommandLineArgs.Item(1).ToString) - 3)
-            Dim arg3 As String = Right(My.Application.CommandLineArgs.Item(2).ToString, Len(My.Application.CommandLineArgs.Item(2).ToString) - 3)
-            Dim arg4 As String = Right(My.Application.CommandLineArgs.Item(3).ToString, Len(My.Application.CommandLineArgs.Item(3).ToString) - 3)
-            Dim arg5 As Object = Right(My.Application.CommandLineArgs.Item(4).ToString, Len(My.Application.CommandLineArgs.Item(4).ToString) - 3)
+            Dim arg2 As String = Strings.Right(My.Application.CommandLineArgs.Item(1).ToString, Len(My.Application.CommandLineArgs.Item(1).ToString) - 3)
+            Dim arg3 As String = Strings.Right(My.Application.CommandLineArgs.Item(2).ToString, Len(My.Application.CommandLineArgs.Item(2).ToString) - 3)
+            Dim arg4 As String = Strings.Right(My.Application.CommandLineArgs.Item(3).ToString, Len(My.Application.CommandLineArgs.Item(3).ToString) - 3)
+            Dim arg5 As Object = Strings.Right(My.Application.CommandLineArgs.Item(4).ToString, Len(My.Application.CommandLineArgs.Item(4).ToString) - 3)
 
             Dim shObj As New IWshRuntimeLibrary.IWshShell_Class
             Dim LnkFileName As String = arg1
