@@ -637,7 +637,7 @@ namespace WinMaster
                                     RootKey.OpenSubKey(SubKeys[0],true).CreateSubKey(SubKeys[iV - 1]);
                                     break;
                                 default:
-                                    RootKey.OpenSubKey(SubKeys[0] + "\\" + SubKeys[iV-1-1],true).CreateSubKey(SubKeys[iV - 1]);
+                                    RootKey.OpenSubKey(SubKeys[0] + SubKeyName.Substring(0, SubKeyName.LastIndexOf("\\")),true).CreateSubKey(SubKeys[iV - 1]);
                                     break;
                             }
                         }
@@ -712,7 +712,7 @@ namespace WinMaster
                                     RootKey.OpenSubKey(SubKeys[0], true).CreateSubKey(SubKeys[iV - 1]);
                                     break;
                                 default:
-                                    RootKey.OpenSubKey(SubKeys[0] + "\\" + SubKeys[iV - 1 - 1], true).CreateSubKey(SubKeys[iV - 1]);
+                                    RootKey.OpenSubKey(SubKeys[0] + SubKeyName.Substring(0, SubKeyName.LastIndexOf("\\")), true).CreateSubKey(SubKeys[iV - 1]);
                                     break;
                             }
                         }
@@ -780,7 +780,7 @@ namespace WinMaster
                                     RootKey.OpenSubKey(SubKeys[0], true).CreateSubKey(SubKeys[iV - 1]);
                                     break;
                                 default:
-                                    RootKey.OpenSubKey(SubKeys[0] + "\\" + SubKeys[iV - 1 - 1], true).CreateSubKey(SubKeys[iV - 1]);
+                                    RootKey.OpenSubKey(SubKeys[0] + SubKeyName.Substring(0, SubKeyName.LastIndexOf("\\")), true).CreateSubKey(SubKeys[iV - 1]);
                                     break;
                             }
                         }
@@ -843,7 +843,7 @@ namespace WinMaster
                                     RootKey.OpenSubKey(SubKeys[0], true).CreateSubKey(SubKeys[iV - 1]);
                                     break;
                                 default:
-                                    RootKey.OpenSubKey(SubKeys[0] + "\\" + SubKeys[iV - 1 - 1], true).CreateSubKey(SubKeys[iV - 1]);
+                                    RootKey.OpenSubKey(SubKeys[0] + SubKeyName_.Substring(0, SubKeyName_.LastIndexOf("\\")), true).CreateSubKey(SubKeys[iV - 1]);
                                     break;
                             }
                         }
@@ -906,7 +906,7 @@ namespace WinMaster
                                     RootKey.OpenSubKey(SubKeys[0], true).CreateSubKey(SubKeys[iV - 1]);
                                     break;
                                 default:
-                                    RootKey.OpenSubKey(SubKeys[0] + "\\" + SubKeys[iV - 1 - 1], true).CreateSubKey(SubKeys[iV - 1]);
+                                    RootKey.OpenSubKey(SubKeys[0] + SubKeyName_.Substring(0, SubKeyName_.LastIndexOf("\\")), true).CreateSubKey(SubKeys[iV - 1]);
                                     break;
                             }
                         }
