@@ -643,7 +643,7 @@ namespace WinMaster
                         }
                     }
                 }
-                string ReturnValueString = RootKey.OpenSubKey(SubKeys[0] + "\\" + SubKeyName, true).GetValue(KeyName,DefaultValue).ToString();
+                string ReturnValueString = RootKey.OpenSubKey(SubKeys[0] + SubKeyName, true).GetValue(KeyName,DefaultValue).ToString();
                 if (ConvertSystemVar == true)
                 {
                     ReturnValueString = Public_ConvertSystemVarToTrueLocation(ReturnValueString);
@@ -723,7 +723,7 @@ namespace WinMaster
                 {
                     NewWriteValue = Public_ConvertSystemVarToTrueLocation(WriteValue);
                 }
-                RootKey.OpenSubKey(SubKeys[0] + "\\" + SubKeyName, true).SetValue(KeyName,NewWriteValue,ValueKind);
+                RootKey.OpenSubKey(SubKeys[0] + SubKeyName, true).SetValue(KeyName,NewWriteValue,ValueKind);
                 return true;
             }
             catch (Exception Ex)
@@ -786,7 +786,7 @@ namespace WinMaster
                         }
                     }
                 }
-                RootKey.OpenSubKey(SubKeys[0] + "\\" + SubKeyName, true).DeleteValue(KeyName, false);
+                RootKey.OpenSubKey(SubKeys[0] + SubKeyName, true).DeleteValue(KeyName, false);
                 return true;
             }
             catch (Exception Ex)
@@ -849,7 +849,7 @@ namespace WinMaster
                         }
                     }
                 }
-                RootKey.OpenSubKey(SubKeys[0] + "\\" + SubKeyName_, true).CreateSubKey(SubKeyName);
+                RootKey.OpenSubKey(SubKeys[0] + SubKeyName_, true).CreateSubKey(SubKeyName);
                 return true;
             }
             catch (Exception Ex)
@@ -912,7 +912,7 @@ namespace WinMaster
                         }
                     }
                 }
-                 RootKey.OpenSubKey(SubKeys[0] + "\\" + SubKeyName_, true).DeleteSubKeyTree(SubKeyName);
+                 RootKey.OpenSubKey(SubKeys[0] + SubKeyName_, true).DeleteSubKeyTree(SubKeyName);
                 return true;
             }
             catch (Exception Ex)
