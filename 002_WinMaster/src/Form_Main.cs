@@ -23,9 +23,10 @@ namespace WinMaster
         /// </summary>
         private static void MarkColorButton(Button[] Buttons, string ColorIndex)
         {
+            Color BackColor = Class_Function.Public_GetColorStyle_BackColor();
             for (int i = 0; i < Buttons.Length; i++)
             {
-                Buttons[i].FlatAppearance.BorderColor = (i + 1).ToString() == ColorIndex ? Color.White : Class_Function.Public_GetColorStyle_BackColor();
+                Buttons[i].FlatAppearance.BorderColor = (i + 1).ToString() == ColorIndex ? Color.White : BackColor;
             }
         }
         /// <summary>
@@ -34,10 +35,11 @@ namespace WinMaster
         public void LoadColor()
         {
             BackColor = Class_Function.Public_GetColorStyle_BackColor();
+            Color OtherColor = Class_Function.Public_GetColorStyle_OtherColor();
             foreach (Control Item in new Control[] { button1, button2, button3, label1, label2 })
             {
                 Item.BackColor = BackColor;
-                Item.ForeColor = Class_Function.Public_GetColorStyle_OtherColor();
+                Item.ForeColor = OtherColor;
             }
         }
         /// <summary>
