@@ -1646,7 +1646,6 @@ namespace WinMaster
                     ObjForm.tabControl1.SelectedIndex = 0;
                     break;
                 case 2:
-                    Directory.CreateDirectory("c:\\windows\\gh");
                     ObjForm.button2.BackColor = Public_GetColorStyle_OtherColor();
                     ObjForm.button2.ForeColor = Public_GetColorStyle_BackColor();
                     ObjForm.button1.BackColor = Public_GetColorStyle_BackColor();

@@ -1,5 +1,6 @@
 using System;
 using System.Drawing;
+using System.IO;
 using System.Windows.Forms;
 using Microsoft.Win32;
 using Xunit;
@@ -77,6 +78,7 @@ namespace WinMaster.Tests
             AssertSideButtons(View.tabControl1, new[] { View.button1, View.button2, View.button3, View.button4, View.button23 }, new[] { 0, 1, 2, 3, Environment.OSVersion.Version.Minor == 2 ? 5 : 4 });
             Form_SystemBoot Boot = Open(new Form_SystemBoot());
             AssertSideButtons(Boot.tabControl1, new[] { Boot.button1, Boot.button2 }, new[] { 0, 1 });
+            Assert.False(Directory.Exists("c:\\windows\\gh"));
             Form_RightMenu Menu = Open(new Form_RightMenu());
             AssertSideButtons(Menu.tabControl1, new[] { Menu.button1, Menu.button2 }, new[] { 0, 1 });
         }
