@@ -2,7 +2,7 @@ Public Class Form1
 
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Any failure, including fewer than five arguments or one shorter than three characters,
-        ' ends the process at once, so no window is ever shown.
+        ' ends the process at once with exit code 1, so no window is ever shown.
         Try
             'Je crée l'argument pour la création du raccourci
             Dim arg1 As String = Strings.Right(My.Application.CommandLineArgs.Item(0).ToString, Len(My.Application.CommandLineArgs.Item(0).ToString) - 3)
@@ -28,7 +28,7 @@ Public Class Form1
             End With
             End
         Catch ex As Exception
-            End
+            Environment.Exit(1)
         End Try
     End Sub
 End Class
