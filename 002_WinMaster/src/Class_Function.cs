@@ -144,7 +144,7 @@ namespace WinMaster
         /// <param name="IsRunAsAdmin">是否器用管理员权限启动</param>
         /// <param name="HasErrorBox">启动出现错误时，是否产生一个错误提示窗口</param>
         /// <param name="WaitForExit">是否等待程序退出</param>
-        /// <returns>操作是否成功</returns>
+        /// <returns>操作是否成功(等待程序退出时，程序的退出代码不为0即为失败)</returns>
         public static bool Public_ShellPrograms(string AppPath, string AppArgs, bool IsHidden, bool IsRunAsAdmin, bool HasErrorBox, bool WaitForExit)
         {
             bool IsVista=true;
@@ -160,7 +160,8 @@ namespace WinMaster
                     if (WaitForExit==true)
                     {
                         Start = Process.Start(StartInfo);
-                        Start.WaitForExit();
+                        Start?.WaitForExit();
+                        return Start == null || Start.ExitCode == 0;
                     }
                     else
                     {
@@ -179,7 +180,8 @@ namespace WinMaster
                     if (WaitForExit == true)
                     {
                         Start = Process.Start(StartInfo);
-                        Start.WaitForExit();
+                        Start?.WaitForExit();
+                        return Start == null || Start.ExitCode == 0;
                     }
                     else
                     {
@@ -947,6 +949,13 @@ namespace WinMaster
             Form.ShowDialog();
         }
         /// <summary>
+        /// 将一个启动参数加上引号，使其中的空格、引号和反斜杠原样传给程序
+        /// </summary>
+        private static string QuoteArgument(string Argument)
+        {
+            return "\"" + Regex.Replace(Regex.Replace(Argument, "(\\\\*)\"", "$1$1\\\""), "(\\\\+)$", "$1$1") + "\"";
+        }
+        /// <summary>
         /// 公共过程：创建快捷方式
         /// </summary>
         /// <param name="ShortcutPath">快捷方式应该放置的位置</param>
@@ -962,7 +971,10 @@ namespace WinMaster
             try
             {
                 string CreateLinkExeFile = Application.StartupPath + "\\CreateLink.exe";
-                Public_ShellPrograms(CreateLinkExeFile, "/A=" + ShortcutPath + " /B=" + TargetPath + " /C=" + ProgramArgs + " /D=" + Info+" /E="+Icon, false, false, true, true);
+                if (Public_ShellPrograms(CreateLinkExeFile, QuoteArgument("/A=" + ShortcutPath) + " " + QuoteArgument("/B=" + TargetPath) + " " + QuoteArgument("/C=" + ProgramArgs) + " " + QuoteArgument("/D=" + Info) + " " + QuoteArgument("/E=" + Icon), false, false, true, true) == false)
+                {
+                    throw new IOException("CreateLink.exe");
+                }
                 if (HasFinishBox==true)
                 {
                     PublicDialog_MessageBox("成功创建快捷方式", "已在指定的位置上创建指定的的快捷方式", "info", false, true, "", "确定", false, "", 0, 0, 0, 0, true);
