@@ -456,9 +456,8 @@ namespace WinMaster
                 {
                     int Index = 0;
                 }
-                FileLocationWithIndex = FileLocationWithIndex.Substring(FileLocationWithIndex.LastIndexOf(","), FileLocationWithIndex.Length - FileLocationWithIndex.LastIndexOf(","));
+                FileLocationWithIndex = FileLocationWithIndex.Substring(FileLocationWithIndex.LastIndexOf(",") + 1);
                 FileLocationWithIndex = FileLocationWithIndex.Replace(",", "");
-                FileLocationWithIndex = FileLocationWithIndex.Replace("-", "");
                 int Index_ = Convert.ToInt32(FileLocationWithIndex);
                 IntPtr pOutLarge = IntPtr.Zero;
                 IntPtr pOutSmall = IntPtr.Zero;
@@ -504,9 +503,8 @@ namespace WinMaster
                 {
                     int Index = 0;
                 }
-                FileLocationWithIndex = FileLocationWithIndex.Substring(FileLocationWithIndex.LastIndexOf(","), FileLocationWithIndex.Length - FileLocationWithIndex.LastIndexOf(","));
+                FileLocationWithIndex = FileLocationWithIndex.Substring(FileLocationWithIndex.LastIndexOf(",") + 1);
                 FileLocationWithIndex = FileLocationWithIndex.Replace(",", "");
-                FileLocationWithIndex = FileLocationWithIndex.Replace("-", "");
                 int Index_ = Convert.ToInt32(FileLocationWithIndex);
                 IntPtr pOutLarge = IntPtr.Zero;
                 IntPtr pOutSmall = IntPtr.Zero;
