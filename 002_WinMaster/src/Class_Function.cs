@@ -28,6 +28,9 @@ namespace WinMaster
 
         [DllImport("user32.dll", CharSet = CharSet.Auto, SetLastError = true)]
         private static extern bool SystemParametersInfo(uint uAction, uint uParam, System.Text.StringBuilder lpvParam, uint init);
+
+        [DllImport("user32.dll")]
+        private static extern bool DestroyIcon(IntPtr hIcon);
         
         //过程私有调用
         /// <summary>
@@ -464,6 +467,8 @@ namespace WinMaster
                 ExtractIconEx(FileLocation, -1, ref pOutLarge, ref pOutSmall, 1);
                 ExtractIconEx(FileLocation, Index_, ref pOutLarge, ref pOutSmall, 1);
                 ImageListC.Images.Add(Icon.FromHandle(pOutLarge).ToBitmap());
+                DestroyIcon(pOutLarge);
+                DestroyIcon(pOutSmall);
             }
             catch
             {
@@ -472,6 +477,8 @@ namespace WinMaster
                 ExtractIconEx(Application.StartupPath + "\\MGRES.DLL", -1, ref pOutLarge, ref pOutSmall, 1);
                 ExtractIconEx(Application.StartupPath + "\\MGRES.DLL", 0, ref pOutLarge, ref pOutSmall, 1);
                 ImageListC.Images.Add(Icon.FromHandle(pOutLarge).ToBitmap());
+                DestroyIcon(pOutLarge);
+                DestroyIcon(pOutSmall);
             }
         }
         /// <summary>
@@ -511,6 +518,8 @@ namespace WinMaster
                 ExtractIconEx(FileLocation, -1, ref pOutLarge, ref pOutSmall, 1);
                 ExtractIconEx(FileLocation, Index_, ref pOutLarge, ref pOutSmall, 1);
                 ImageListC.Image=Icon.FromHandle(pOutLarge).ToBitmap();
+                DestroyIcon(pOutLarge);
+                DestroyIcon(pOutSmall);
             }
             catch
             {
@@ -519,6 +528,8 @@ namespace WinMaster
                 ExtractIconEx(Application.StartupPath + "\\MGRES.DLL", -1, ref pOutLarge, ref pOutSmall, 1);
                 ExtractIconEx(Application.StartupPath + "\\MGRES.DLL", 0, ref pOutLarge, ref pOutSmall, 1);
                 ImageListC.Image = Icon.FromHandle(pOutLarge).ToBitmap();
+                DestroyIcon(pOutLarge);
+                DestroyIcon(pOutSmall);
             }
         }
         /// <summary>

@@ -1,11 +1,14 @@
 /* Stand-in for Windows' user32.dll, built as libuser32.so beside WinMaster.exe, where Mono looks
-   for it. Only SystemParametersInfo with SPI_GETDESKWALLPAPER, which Class_Function calls: this
-   stand-in's desktop takes its wallpaper's path from the environment variable WALLPAPER (empty
-   when unset, as Windows answers with no wallpaper). */
+   for it. Only what Class_Function calls: SystemParametersInfo with SPI_GETDESKWALLPAPER, whose
+   desktop takes its wallpaper's path from the environment variable WALLPAPER (empty when unset, as
+   Windows answers with no wallpaper), and DestroyIcon, for an icon of the shell32 stand-in, which
+   on Mono is a libgdiplus bitmap. */
 #include <stdio.h>
 #include <stdlib.h>
 
 #define SPI_GETDESKWALLPAPER 0x0073
+
+extern int GdipDisposeImage(void *image);
 
 int SystemParametersInfo(unsigned int uAction, unsigned int uParam, char *lpvParam, unsigned int init)
 {
@@ -14,4 +17,9 @@ int SystemParametersInfo(unsigned int uAction, unsigned int uParam, char *lpvPar
         return 0;
     snprintf(lpvParam, uParam, "%s", wallpaper ? wallpaper : "");
     return 1;
+}
+
+int DestroyIcon(void *icon)
+{
+    return icon != NULL && GdipDisposeImage(icon) == 0;
 }
