@@ -956,6 +956,7 @@ namespace WinMaster
             Form.label_Title.Text = Title;
             Form.Location = new Point(FormX + (FormW - Form.Size.Width) / 2, FormY + (FormH - Form.Size.Height) / 2);
             Form.ShowDialog();
+            Form.Dispose();
         }
         /// <summary>
         /// 将一个启动参数加上引号，使其中的空格、引号和反斜杠原样传给程序
