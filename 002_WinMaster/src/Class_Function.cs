@@ -439,10 +439,8 @@ namespace WinMaster
         {
             try
             {
-                int TempLenth = FileLocationWithIndex.Length;
-                string TempLocation = Convert.ToString(FileLocationWithIndex.LastIndexOf(","));
                 string FileLocation;
-                if (TempLocation == "-1")
+                if (FileLocationWithIndex.LastIndexOf(",") == -1)
                 {
                     FileLocation = Application.StartupPath + "\\ImagesLib.DLL";
                 }
@@ -452,20 +450,14 @@ namespace WinMaster
                 }
                 if (System.IO.File.Exists(FileLocation) == false)
                 {
-                    String FileLocationTemp= Public_ConvertSystemVarToTrueLocation(FileLocation);
-                    FileLocation= FileLocationTemp;
-                }
-                if (Regex.Matches(FileLocationWithIndex, ",").Count == 0)
-                {
-                    int Index = 0;
+                    FileLocation = Public_ConvertSystemVarToTrueLocation(FileLocation);
                 }
                 FileLocationWithIndex = FileLocationWithIndex.Substring(FileLocationWithIndex.LastIndexOf(",") + 1);
-                FileLocationWithIndex = FileLocationWithIndex.Replace(",", "");
-                int Index_ = Convert.ToInt32(FileLocationWithIndex);
+                int Index = Convert.ToInt32(FileLocationWithIndex);
                 IntPtr pOutLarge = IntPtr.Zero;
                 IntPtr pOutSmall = IntPtr.Zero;
                 ExtractIconEx(FileLocation, -1, ref pOutLarge, ref pOutSmall, 1);
-                ExtractIconEx(FileLocation, Index_, ref pOutLarge, ref pOutSmall, 1);
+                ExtractIconEx(FileLocation, Index, ref pOutLarge, ref pOutSmall, 1);
                 ImageListC.Images.Add(Icon.FromHandle(pOutLarge).ToBitmap());
                 DestroyIcon(pOutLarge);
                 DestroyIcon(pOutSmall);
@@ -485,15 +477,13 @@ namespace WinMaster
         /// 公共过程：从特定资源文件中加载图标到指定的图像盒子中
         /// </summary>
         /// <param name="FileLocationWithIndex">资源文件位置</param>
-        /// <param name="ImageListC">图像盒子</param>
-        public static void Public_LoadIconsFormResourcesFileToPictureBox(string FileLocationWithIndex, PictureBox ImageListC)
+        /// <param name="PictureBoxC">图像盒子</param>
+        public static void Public_LoadIconsFormResourcesFileToPictureBox(string FileLocationWithIndex, PictureBox PictureBoxC)
         {
             try
             {
-                int TempLenth = FileLocationWithIndex.Length;
-                string TempLocation = Convert.ToString(FileLocationWithIndex.LastIndexOf(","));
                 string FileLocation;
-                if (TempLocation == "-1")
+                if (FileLocationWithIndex.LastIndexOf(",") == -1)
                 {
                     FileLocation = Application.StartupPath + "\\ImagesLib.DLL";
                 }
@@ -503,21 +493,15 @@ namespace WinMaster
                 }
                 if (System.IO.File.Exists(FileLocation) == false)
                 {
-                    String FileLocationTemp = Public_ConvertSystemVarToTrueLocation(FileLocation);
-                    FileLocation = FileLocationTemp;
-                }
-                if (Regex.Matches(FileLocationWithIndex, ",").Count == 0)
-                {
-                    int Index = 0;
+                    FileLocation = Public_ConvertSystemVarToTrueLocation(FileLocation);
                 }
                 FileLocationWithIndex = FileLocationWithIndex.Substring(FileLocationWithIndex.LastIndexOf(",") + 1);
-                FileLocationWithIndex = FileLocationWithIndex.Replace(",", "");
-                int Index_ = Convert.ToInt32(FileLocationWithIndex);
+                int Index = Convert.ToInt32(FileLocationWithIndex);
                 IntPtr pOutLarge = IntPtr.Zero;
                 IntPtr pOutSmall = IntPtr.Zero;
                 ExtractIconEx(FileLocation, -1, ref pOutLarge, ref pOutSmall, 1);
-                ExtractIconEx(FileLocation, Index_, ref pOutLarge, ref pOutSmall, 1);
-                ImageListC.Image=Icon.FromHandle(pOutLarge).ToBitmap();
+                ExtractIconEx(FileLocation, Index, ref pOutLarge, ref pOutSmall, 1);
+                PictureBoxC.Image=Icon.FromHandle(pOutLarge).ToBitmap();
                 DestroyIcon(pOutLarge);
                 DestroyIcon(pOutSmall);
             }
@@ -527,7 +511,7 @@ namespace WinMaster
                 IntPtr pOutSmall = IntPtr.Zero;
                 ExtractIconEx(Application.StartupPath + "\\MGRES.DLL", -1, ref pOutLarge, ref pOutSmall, 1);
                 ExtractIconEx(Application.StartupPath + "\\MGRES.DLL", 0, ref pOutLarge, ref pOutSmall, 1);
-                ImageListC.Image = Icon.FromHandle(pOutLarge).ToBitmap();
+                PictureBoxC.Image = Icon.FromHandle(pOutLarge).ToBitmap();
                 DestroyIcon(pOutLarge);
                 DestroyIcon(pOutSmall);
             }
