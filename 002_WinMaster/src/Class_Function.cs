@@ -102,8 +102,7 @@ namespace WinMaster
         {
             StringBuilder s = new StringBuilder(200);
             SystemParametersInfo(SPI_GETDESKWALLPAPER, 200, s, 0);
-            string Location = s.ToString();
-            return Location;
+            return s.ToString();
         }
         /// <summary>
         /// 当需要一个这个功能正在开发中的提示时，调用
@@ -239,13 +238,13 @@ namespace WinMaster
             if (File.Exists(MCFFile) ==true)
             {
                 StringBuilder stringBuilder = new System.Text.StringBuilder(500);
-                int num = Class_Function.GetPrivateProfileString(Section,Key, DefaultValue, stringBuilder, 500, MCFFile);
-                string Temp = stringBuilder.ToString();
+                GetPrivateProfileString(Section,Key, DefaultValue, stringBuilder, 500, MCFFile);
+                string Value = stringBuilder.ToString();
                 if (ConvertSystemVar==true)
                 {
-                    Temp = Public_ConvertSystemVarToTrueLocation(Temp);
+                    Value = Public_ConvertSystemVarToTrueLocation(Value);
                 }
-                return Temp;
+                return Value;
             }
             else
             {
@@ -525,20 +524,19 @@ namespace WinMaster
         {
             try
             {
-                int tvi = Regex.Matches(HasVarStrings, "%").Count;
-                if (tvi == 2 && System.IO.File.Exists(HasVarStrings) == false)
+                int PercentCount = Regex.Matches(HasVarStrings, "%").Count;
+                if (PercentCount == 2 && System.IO.File.Exists(HasVarStrings) == false)
                 {
-                    int TempNumer = HasVarStrings.IndexOf("%");
-                    int TempNumer2 = HasVarStrings.LastIndexOf("%");
-                    string TempNumer3 = HasVarStrings.Substring(TempNumer, TempNumer2 - (TempNumer - 1));
-                    TempNumer3 = TempNumer3.Replace("%", "");
-                    string TempNumer4 = Environment.GetEnvironmentVariable(TempNumer3);
-                    if (string.IsNullOrEmpty(TempNumer4))
+                    int VarStart = HasVarStrings.IndexOf("%");
+                    int VarEnd = HasVarStrings.LastIndexOf("%");
+                    string VarName = HasVarStrings.Substring(VarStart, VarEnd - (VarStart - 1));
+                    VarName = VarName.Replace("%", "");
+                    string VarValue = Environment.GetEnvironmentVariable(VarName);
+                    if (string.IsNullOrEmpty(VarValue))
                     {
                         return HasVarStrings;
                     }
-                    TempNumer3 = HasVarStrings.Replace(HasVarStrings.Substring(TempNumer, TempNumer2 - (TempNumer - 1)), TempNumer4);
-                    return TempNumer3;
+                    return HasVarStrings.Replace(HasVarStrings.Substring(VarStart, VarEnd - (VarStart - 1)), VarValue);
                 }
                 else
                 {
