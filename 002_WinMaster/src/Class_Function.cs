@@ -155,7 +155,7 @@ namespace WinMaster
                 if (IsRunAsAdmin == false)
                 {
                     ProcessStartInfo StartInfo = new ProcessStartInfo();
-                    Process Start = new Process();
+                    Process Start;
                     StartInfo.Verb = "open";
                     StartInfo.Arguments = AppArgs;
                     StartInfo.FileName = AppPath;
@@ -175,7 +175,7 @@ namespace WinMaster
                     if (IsRunAsAdmin==IsVista)
                     {
                     ProcessStartInfo StartInfo = new ProcessStartInfo();
-                    Process Start = new Process();
+                    Process Start;
                     StartInfo.Verb = "runas";
                     StartInfo.Arguments = AppArgs;
                     StartInfo.FileName = AppPath;
@@ -336,13 +336,11 @@ namespace WinMaster
                     G=44;
                     B=44;
                 }
-                Color BackColor = System.Drawing.Color.FromArgb(R, G, B);
-                return BackColor;
+                return Color.FromArgb(R, G, B);
             }
             catch
             {
-                Color BackColor = System.Drawing.Color.FromArgb(44, 44, 44);
-                return BackColor;
+                return Color.FromArgb(44, 44, 44);
             }
         }
         /// <summary>
@@ -378,13 +376,11 @@ namespace WinMaster
                     G = 96;
                     B = 9;
                 }
-                Color BackColor = System.Drawing.Color.FromArgb(R, G, B);
-                return BackColor;
+                return Color.FromArgb(R, G, B);
             }
             catch
             {
-                Color BackColor = System.Drawing.Color.FromArgb(183, 96, 9);
-                return BackColor;
+                return Color.FromArgb(183, 96, 9);
             }
         }
         /// <summary>
@@ -643,7 +639,7 @@ namespace WinMaster
                 }
                 return ReturnValueString;
             }
-            catch (Exception Ex)
+            catch
             {
                 if (HasErrorBox == true)
                 {
@@ -719,7 +715,7 @@ namespace WinMaster
                 RootKey.OpenSubKey(SubKeys[0] + SubKeyName, true).SetValue(KeyName,NewWriteValue,ValueKind);
                 return true;
             }
-            catch (Exception Ex)
+            catch
             {
                 if (HasErrorBox == true)
                 {
@@ -782,7 +778,7 @@ namespace WinMaster
                 RootKey.OpenSubKey(SubKeys[0] + SubKeyName, true).DeleteValue(KeyName, false);
                 return true;
             }
-            catch (Exception Ex)
+            catch
             {
                 if (HasErrorBox == true)
                 {
@@ -845,7 +841,7 @@ namespace WinMaster
                 RootKey.OpenSubKey(SubKeys[0] + SubKeyName_, true).CreateSubKey(SubKeyName);
                 return true;
             }
-            catch (Exception Ex)
+            catch
             {
                 if (HasErrorBox == true)
                 {
@@ -908,7 +904,7 @@ namespace WinMaster
                  RootKey.OpenSubKey(SubKeys[0] + SubKeyName_, true).DeleteSubKeyTree(SubKeyName);
                 return true;
             }
-            catch (Exception Ex)
+            catch
             {
                 if (HasErrorBox == true)
                 {
