@@ -1328,26 +1328,25 @@ namespace WinMaster
         /// <param name="obj">系统外观 用户空间对象</param>
         public static void SystemStyle_LoadDesktopIconsShowType(Form_SystemView obj)
         {
-            string NK_RegitstryKey = "{645FF040-5081-101B-9F08-00AA002F954E}";
-            string MC_RegitstryKey = "{F02C1A0D-BE21-4350-88B0-7367FC96EF3C}";
-            string UF_RegitstryKey = "{59031a47-3f72-44a7-89c5-5595fe6b30ee}";
+            string RecycleBinIcon_RegitstryKey = "{645FF040-5081-101B-9F08-00AA002F954E}";
+            string NetworkIcon_RegitstryKey = "{F02C1A0D-BE21-4350-88B0-7367FC96EF3C}";
+            string UserFilesIcon_RegitstryKey = "{59031a47-3f72-44a7-89c5-5595fe6b30ee}";
             string ComputerIcon_RegitstryKey = "{20D04FE0-3AEA-1069-A2D8-08002B30309D}";
             string ControlBoardIcon_RegitstryKey = "{5399E694-6CE5-4D6C-8FCE-1D8870FDCBA0}";
             string IEIcon_RegitstryKey="{4B6C7757-AAF6-46AF-A2D2-D31CEE866228}";
             string[] RegistrySubKeys_Ragular = new string[] { "Software", "Microsoft", "Windows", "CurrentVersion", "Explorer" ,"HideDesktopIcons","NewStartPanel"};
-            string[] RegistrySubKeys_ClassicalMemberStartMenu = new string[] { "Software", "Microsoft", "Windows", "CurrentVersion", "Explorer" ,"HideDesktopIcons","HideDesktopIcons"};
-            string[] RegistrySubKeys_LocalMachinePackages = new string[] { "SOFTWARE", "Microsoft", "Windows", "CurrentVersion", "Explorer", "HideDesktopIcons", "NewStartPanel" };
+            string[] RegistrySubKeys_HideIconsPackages = new string[] { "SOFTWARE", "Microsoft", "Windows", "CurrentVersion", "Explorer", "HideDesktopIcons", "NewStartPanel" };
 
             //过程：加载注册表等信息并且转换到适合用户体验的情景中
-            if (Public_RegistryOperat_GetValue(Registry.CurrentUser, RegistrySubKeys_Ragular, UF_RegitstryKey, "1", false, false, false) == "1")
+            if (Public_RegistryOperat_GetValue(Registry.CurrentUser, RegistrySubKeys_Ragular, UserFilesIcon_RegitstryKey, "1", false, false, false) == "1")
             {
-                obj.Button_HS_NK.Location = new Point(0, 0);
-                obj.Button_HS_NK.Text = "显示";
+                obj.Button_HS_UF.Location = new Point(0, 0);
+                obj.Button_HS_UF.Text = "显示";
             }
             else
             {
-                obj.Button_HS_NK.Location = new Point(50, 0);
-                obj.Button_HS_NK.Text = "隐藏";
+                obj.Button_HS_UF.Location = new Point(50, 0);
+                obj.Button_HS_UF.Text = "隐藏";
             }
             if (Public_RegistryOperat_GetValue(Registry.CurrentUser, RegistrySubKeys_Ragular, ComputerIcon_RegitstryKey, "1", false, false, false) == "1")
             {
@@ -1359,7 +1358,7 @@ namespace WinMaster
                 obj.button5.Location = new Point(50, 0);
                 obj.button5.Text = "隐藏";
             }
-            if (Public_RegistryOperat_GetValue(Registry.CurrentUser, RegistrySubKeys_Ragular, MC_RegitstryKey, "1", false, false, false) == "1")
+            if (Public_RegistryOperat_GetValue(Registry.CurrentUser, RegistrySubKeys_Ragular, NetworkIcon_RegitstryKey, "1", false, false, false) == "1")
             {
                 obj.button6.Location = new Point(0, 0);
                 obj.button6.Text = "显示";
@@ -1389,7 +1388,7 @@ namespace WinMaster
                 obj.button8.Location = new Point(50, 0);
                 obj.button8.Text = "隐藏";
             }
-            if (Public_RegistryOperat_GetValue(Registry.CurrentUser, RegistrySubKeys_LocalMachinePackages, NK_RegitstryKey, "1", false, false, false) == "1")
+            if (Public_RegistryOperat_GetValue(Registry.CurrentUser, RegistrySubKeys_HideIconsPackages, RecycleBinIcon_RegitstryKey, "1", false, false, false) == "1")
             {
                 obj.button7.Location = new Point(0, 0);
                 obj.button7.Text = "显示";
@@ -1419,17 +1418,14 @@ namespace WinMaster
         /// <param name="SetType">图标设定类型（为HIDE即隐藏，其他即显示桌面图标）</param>
         public static void SystemStyle_SetDesktopIcon(Form_SystemView obj, string IconType, string SetType)
         {
-            string NK_RegitstryKey = "{645FF040-5081-101B-9F08-00AA002F954E}";
-            string MC_RegitstryKey = "{F02C1A0D-BE21-4350-88B0-7367FC96EF3C}";
-            string UF_RegitstryKey = "{59031a47-3f72-44a7-89c5-5595fe6b30ee}";
+            string RecycleBinIcon_RegitstryKey = "{645FF040-5081-101B-9F08-00AA002F954E}";
+            string NetworkIcon_RegitstryKey = "{F02C1A0D-BE21-4350-88B0-7367FC96EF3C}";
+            string UserFilesIcon_RegitstryKey = "{59031a47-3f72-44a7-89c5-5595fe6b30ee}";
             string ComputerIcon_RegitstryKey = "{20D04FE0-3AEA-1069-A2D8-08002B30309D}";
             string ControlBoardIcon_RegitstryKey = "{5399E694-6CE5-4D6C-8FCE-1D8870FDCBA0}";
             string IEIcon_RegitstryKey="{4B6C7757-AAF6-46AF-A2D2-D31CEE866228}";
-            string[] RegistrySubKeys_Ragular = new string[] { "Software", "Microsoft", "Windows", "CurrentVersion", "Explorer" ,"HideDesktopIcons","NewStartPanel"};
-            string[] RegistrySubKeys_ClassicalMemberStartMenu = new string[] { "Software", "Microsoft", "Windows", "CurrentVersion", "Explorer" ,"HideDesktopIcons","HideDesktopIcons"};
             string[] RegistrySubKeys_HideIconsPackages = new string[] { "SOFTWARE", "Microsoft", "Windows", "CurrentVersion", "Explorer", "HideDesktopIcons", "NewStartPanel" };
             string[] RegistrySubKeys_LocalMachinePackages = new string[] { "SOFTWARE", "Microsoft", "Windows", "CurrentVersion", "Explorer", "Desktop", "NameSpace" };
-            string[] RegistrySubKeys_LocalMachineIE= new string[] { "Software", "Microsoft", "Windows", "CurrentVersion", "Explorer", "Desktop", "NameSpace","{4B6C7757-AAF6-46AF-A2D2-D31CEE866228}" };
             //将指定的参数正确化
             string SetType_ = "0";
             if (SetType.ToUpper() == "HIDE")
@@ -1471,13 +1467,13 @@ namespace WinMaster
                 case "RB":
                      if (SetType_ == "0")
                      {
-                         Public_RegistryOperat_WriteValue(Registry.CurrentUser, RegistrySubKeys_HideIconsPackages, NK_RegitstryKey, "0", RegistryValueKind.DWord, false, false, false);
+                         Public_RegistryOperat_WriteValue(Registry.CurrentUser, RegistrySubKeys_HideIconsPackages, RecycleBinIcon_RegitstryKey, "0", RegistryValueKind.DWord, false, false, false);
                          obj.button7.Location = new Point(50, 0);
                          obj.button7.Text = "隐藏";
                      }
                      else
                      {
-                         Public_RegistryOperat_WriteValue(Registry.CurrentUser, RegistrySubKeys_HideIconsPackages, NK_RegitstryKey, "1", RegistryValueKind.DWord, false, false, false);
+                         Public_RegistryOperat_WriteValue(Registry.CurrentUser, RegistrySubKeys_HideIconsPackages, RecycleBinIcon_RegitstryKey, "1", RegistryValueKind.DWord, false, false, false);
                          obj.button7.Location = new Point(0, 0);
                          obj.button7.Text = "显示";
                      }
@@ -1485,27 +1481,27 @@ namespace WinMaster
                 case "UF":
                     if (SetType_ == "0")
                     {
-                        Public_RegistryOperat_WriteValue(Registry.CurrentUser, RegistrySubKeys_HideIconsPackages, UF_RegitstryKey, "0", RegistryValueKind.DWord, false, false, false);
-                        obj.Button_HS_NK.Location = new Point(50, 0);
-                        obj.Button_HS_NK.Text = "隐藏";
+                        Public_RegistryOperat_WriteValue(Registry.CurrentUser, RegistrySubKeys_HideIconsPackages, UserFilesIcon_RegitstryKey, "0", RegistryValueKind.DWord, false, false, false);
+                        obj.Button_HS_UF.Location = new Point(50, 0);
+                        obj.Button_HS_UF.Text = "隐藏";
                     }
                     else
                     {
-                        Public_RegistryOperat_WriteValue(Registry.CurrentUser, RegistrySubKeys_HideIconsPackages, UF_RegitstryKey, "1", RegistryValueKind.DWord, false, false, false);
-                        obj.Button_HS_NK.Location = new Point(0, 0);
-                        obj.Button_HS_NK.Text = "显示";
+                        Public_RegistryOperat_WriteValue(Registry.CurrentUser, RegistrySubKeys_HideIconsPackages, UserFilesIcon_RegitstryKey, "1", RegistryValueKind.DWord, false, false, false);
+                        obj.Button_HS_UF.Location = new Point(0, 0);
+                        obj.Button_HS_UF.Text = "显示";
                     }
                     break;
                 case "NK":
                     if (SetType_ == "0")
                     {
-                        Public_RegistryOperat_WriteValue(Registry.CurrentUser, RegistrySubKeys_HideIconsPackages, MC_RegitstryKey, "0", RegistryValueKind.DWord, false, false, false);
+                        Public_RegistryOperat_WriteValue(Registry.CurrentUser, RegistrySubKeys_HideIconsPackages, NetworkIcon_RegitstryKey, "0", RegistryValueKind.DWord, false, false, false);
                         obj.button6.Location = new Point(50, 0);
                         obj.button6.Text = "隐藏";
                     }
                     else
                     {
-                        Public_RegistryOperat_WriteValue(Registry.CurrentUser, RegistrySubKeys_HideIconsPackages, MC_RegitstryKey, "1", RegistryValueKind.DWord, false, false, false);
+                        Public_RegistryOperat_WriteValue(Registry.CurrentUser, RegistrySubKeys_HideIconsPackages, NetworkIcon_RegitstryKey, "1", RegistryValueKind.DWord, false, false, false);
                         obj.button6.Location = new Point(0, 0);
                         obj.button6.Text = "显示";
                     }

@@ -44,7 +44,7 @@ namespace WinMaster
             this.button5 = new System.Windows.Forms.Button();
             this.label1 = new System.Windows.Forms.Label();
             this.panel2 = new System.Windows.Forms.Panel();
-            this.Button_HS_NK = new System.Windows.Forms.Button();
+            this.Button_HS_UF = new System.Windows.Forms.Button();
             this.label2 = new System.Windows.Forms.Label();
             this.panel3 = new System.Windows.Forms.Panel();
             this.button6 = new System.Windows.Forms.Button();
@@ -241,25 +241,25 @@ namespace WinMaster
             // panel2
             // 
             this.panel2.BackColor = System.Drawing.Color.DimGray;
-            this.panel2.Controls.Add(this.Button_HS_NK);
+            this.panel2.Controls.Add(this.Button_HS_UF);
             this.panel2.Location = new System.Drawing.Point(280, 60);
             this.panel2.Name = "panel2";
             this.panel2.Size = new System.Drawing.Size(100, 25);
             this.panel2.TabIndex = 2;
             // 
-            // Button_HS_NK
+            // Button_HS_UF
             // 
-            this.Button_HS_NK.BackColor = System.Drawing.Color.Gainsboro;
-            this.Button_HS_NK.FlatStyle = System.Windows.Forms.FlatStyle.Flat;
-            this.Button_HS_NK.ForeColor = System.Drawing.Color.Black;
-            this.Button_HS_NK.Location = new System.Drawing.Point(0, 0);
-            this.Button_HS_NK.Name = "Button_HS_NK";
-            this.Button_HS_NK.Size = new System.Drawing.Size(50, 25);
-            this.Button_HS_NK.TabIndex = 0;
-            this.Button_HS_NK.Tag = "UF";
-            this.Button_HS_NK.Text = "显示";
-            this.Button_HS_NK.UseVisualStyleBackColor = false;
-            this.Button_HS_NK.Click += new System.EventHandler(this.DesktopIconSwitch_Click);
+            this.Button_HS_UF.BackColor = System.Drawing.Color.Gainsboro;
+            this.Button_HS_UF.FlatStyle = System.Windows.Forms.FlatStyle.Flat;
+            this.Button_HS_UF.ForeColor = System.Drawing.Color.Black;
+            this.Button_HS_UF.Location = new System.Drawing.Point(0, 0);
+            this.Button_HS_UF.Name = "Button_HS_UF";
+            this.Button_HS_UF.Size = new System.Drawing.Size(50, 25);
+            this.Button_HS_UF.TabIndex = 0;
+            this.Button_HS_UF.Tag = "UF";
+            this.Button_HS_UF.Text = "显示";
+            this.Button_HS_UF.UseVisualStyleBackColor = false;
+            this.Button_HS_UF.Click += new System.EventHandler(this.DesktopIconSwitch_Click);
             // 
             // label2
             // 
@@ -442,7 +442,7 @@ namespace WinMaster
         public System.Windows.Forms.Button button5;
         private System.Windows.Forms.Label label1;
         private System.Windows.Forms.Panel panel2;
-        public System.Windows.Forms.Button Button_HS_NK;
+        public System.Windows.Forms.Button Button_HS_UF;
         private System.Windows.Forms.Label label2;
         private System.Windows.Forms.Panel panel3;
         public System.Windows.Forms.Button button6;

@@ -36,8 +36,8 @@ namespace WinMaster.Tests
             Icons.SetValue(UserFilesIcon, 0, RegistryValueKind.DWord);
             Registry.LocalMachine.DeleteSubKeyTree(IEOnDesktop, false);
             Form_SystemView View = Open(new Form_SystemView());
-            Assert.Equal(new Point(50, 0), View.Button_HS_NK.Location);
-            Assert.Equal("隐藏", View.Button_HS_NK.Text);
+            Assert.Equal(new Point(50, 0), View.Button_HS_UF.Location);
+            Assert.Equal("隐藏", View.Button_HS_UF.Text);
             Assert.Equal(new Point(0, 0), View.button5.Location);
             Assert.Equal("显示", View.button5.Text);
 
