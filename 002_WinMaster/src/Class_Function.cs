@@ -280,19 +280,18 @@ namespace WinMaster
         /// <returns>判断定义</returns>
         public static bool Public_VerifyMCFConfigFile(string MCFFile, string FileType, bool HasErrorBox)
         {
-            bool Definations = false;
+            bool Verified = false;
             try
             {
-                Definations = false;
                 if (Public_GetMCFValue("MainInfo", "MagicGearVersion", "", false, MCFFile) == Application.ProductVersion && Public_GetMCFValue("MainInfo", "FileType", "", false, MCFFile).ToUpper() == FileType.ToUpper())
                 {
-                    Definations = true;
+                    Verified = true;
                 }
-                if (HasErrorBox == true && Definations == false)
+                if (HasErrorBox == true && Verified == false)
                 {
                     PublicDialog_MessageBox("无法读取配置文件的信息", "无法从该配置文件获取必要的信息，请指定正确的文件。", "error", false, true, "", "确定", false, "", 0,0,0,0,true);
                 }
-                return Definations;
+                return Verified;
             }
             catch
             {
@@ -1606,13 +1605,13 @@ namespace WinMaster
                     ObjForm.button23.ForeColor = Public_GetColorStyle_OtherColor();
                     break;
                 case 5:
-                    int j = 4;
+                    int StartMenuTab = 4;
                     if (Environment.OSVersion.Version.Minor == 2)
                     {
-                        j = 5;
+                        StartMenuTab = 5;
                     }
                     ObjForm.button23.BackColor = Public_GetColorStyle_OtherColor();
-                    ObjForm.tabControl1.SelectedIndex = j;
+                    ObjForm.tabControl1.SelectedIndex = StartMenuTab;
                     ObjForm.button23.ForeColor = Public_GetColorStyle_BackColor();
                     ObjForm.button2.BackColor = Public_GetColorStyle_BackColor();
                     ObjForm.button2.ForeColor = Public_GetColorStyle_OtherColor();
