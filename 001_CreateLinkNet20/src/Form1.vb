@@ -5,18 +5,17 @@ Public Class Form1
         ' ends the process at once with exit code 1, so no window is ever shown.
         Try
             'Je crée l'argument pour la création du raccourci
-            Dim arg1 As String = Strings.Right(My.Application.CommandLineArgs.Item(0).ToString, Len(My.Application.CommandLineArgs.Item(0).ToString) - 3)
+            Dim arg1 As String = Strings.Right(My.Application.CommandLineArgs.Item(0), Len(My.Application.CommandLineArgs.Item(0)) - 3)
             ' Each argument loses its first three characters, whatever they are, and its position
             ' alone sets its role. For example, "/t:C:\app.exe" gives "C:\app.exe".
-            Dim arg2 As String = Strings.Right(My.Application.CommandLineArgs.Item(1).ToString, Len(My.Application.CommandLineArgs.Item(1).ToString) - 3)
-            Dim arg3 As String = Strings.Right(My.Application.CommandLineArgs.Item(2).ToString, Len(My.Application.CommandLineArgs.Item(2).ToString) - 3)
-            Dim arg4 As String = Strings.Right(My.Application.CommandLineArgs.Item(3).ToString, Len(My.Application.CommandLineArgs.Item(3).ToString) - 3)
-            Dim arg5 As Object = Strings.Right(My.Application.CommandLineArgs.Item(4).ToString, Len(My.Application.CommandLineArgs.Item(4).ToString) - 3)
+            Dim arg2 As String = Strings.Right(My.Application.CommandLineArgs.Item(1), Len(My.Application.CommandLineArgs.Item(1)) - 3)
+            Dim arg3 As String = Strings.Right(My.Application.CommandLineArgs.Item(2), Len(My.Application.CommandLineArgs.Item(2)) - 3)
+            Dim arg4 As String = Strings.Right(My.Application.CommandLineArgs.Item(3), Len(My.Application.CommandLineArgs.Item(3)) - 3)
+            Dim arg5 As String = Strings.Right(My.Application.CommandLineArgs.Item(4), Len(My.Application.CommandLineArgs.Item(4)) - 3)
 
             Dim shObj As New IWshRuntimeLibrary.IWshShell_Class
-            Dim LnkFileName As String = arg1
             Dim aLink As IWshRuntimeLibrary.IWshShortcut
-            aLink = shObj.CreateShortcut(LnkFileName)
+            aLink = shObj.CreateShortcut(arg1)
             With aLink
                 .Arguments = arg3
                 .Description = arg4
