@@ -45,13 +45,13 @@ namespace WinMaster
         /// <param name="Button2Text">第二个主按钮的文本值</param>
         /// <param name="HasCheckBox">是否产生一个复选框</param>
         /// <param name="CheckBoxText">复选框的标题</param>
-        /// <param name="FormX">这个窗口的起始位置的X坐标值，当参数StartPoistionTypeIsDIY为False时使用</param>
-        /// <param name="FormY">这个窗口的起始位置的Y坐标值，当参数StartPoistionTypeIsDIY为False时使用</param>
-        /// <param name="FormW">这个窗口的自定义大小的宽度，当参数StartPoistionTypeIsDIY为False时使用</param>
-        /// <param name="FormH">这个窗口的自定义大小的高度，当参数StartPoistionTypeIsDIY为False时使用</param>
-        /// <param name="StartPoistionTypeIsDIY">为True时窗口在屏幕中央显示</param>
+        /// <param name="FormX">这个窗口的起始位置的X坐标值，当参数StartPositionIsCenterScreen为False时使用</param>
+        /// <param name="FormY">这个窗口的起始位置的Y坐标值，当参数StartPositionIsCenterScreen为False时使用</param>
+        /// <param name="FormW">这个窗口的自定义大小的宽度，当参数StartPositionIsCenterScreen为False时使用</param>
+        /// <param name="FormH">这个窗口的自定义大小的高度，当参数StartPositionIsCenterScreen为False时使用</param>
+        /// <param name="StartPositionIsCenterScreen">为True时窗口在屏幕中央显示</param>
         /// <returns>返回用户选择的按钮，并采用对话框风格在用户没选择时强制返回</returns>
-        public static string PublicDialog_MessageBox(string Title, string Info, string ImageType, bool Button1Visible, bool Button2Visible, string Button1Text, string Button2Text, bool HasCheckBox, string CheckBoxText,  int FormX, int FormY, int FormW, int FormH ,bool StartPoistionTypeIsDIY)
+        public static string PublicDialog_MessageBox(string Title, string Info, string ImageType, bool Button1Visible, bool Button2Visible, string Button1Text, string Button2Text, bool HasCheckBox, string CheckBoxText,  int FormX, int FormY, int FormW, int FormH ,bool StartPositionIsCenterScreen)
         {
             Form_MessageBoxDialog dialog=new Form_MessageBoxDialog();
             ImageType=ImageType.ToUpper();
@@ -80,7 +80,7 @@ namespace WinMaster
             dialog.button_B2.Text=Button2Text;
             dialog.checkBox1.Visible = HasCheckBox;
             dialog.checkBox1.Text=CheckBoxText;
-            if (StartPoistionTypeIsDIY) //当启动索引位置为DIY
+            if (StartPositionIsCenterScreen)
             {
                 dialog.StartPosition = FormStartPosition.CenterScreen;
             }
@@ -1437,8 +1437,8 @@ namespace WinMaster
                 case "IE":
                      if (SetType_ == "0")
                      {
-                         RegistryKey NEICSArea = Registry.ClassesRoot.OpenSubKey("CLSID\\" + IEIcon_RegitstryKey);
-                         if (null == NEICSArea)
+                         RegistryKey IEIconClassKey = Registry.ClassesRoot.OpenSubKey("CLSID\\" + IEIcon_RegitstryKey);
+                         if (null == IEIconClassKey)
                          {
                              Registry.ClassesRoot.OpenSubKey("CLSID", true).CreateSubKey(IEIcon_RegitstryKey).SetValue("", "Internet Explorer", RegistryValueKind.String);
                          }
